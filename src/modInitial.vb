@@ -61,6 +61,12 @@ Module modInitial
         Return Stringname
     End Function
 
+    ' Zufallszahl von Untergrenze bis unter Obergrenze + 1: Int() des Ergebnisses trifft jede ganze
+    ' Zahl von Untergrenze bis Obergrenze gleich oft. Randomize ruft der Aufrufer.
+    Public Function Zufall(ByVal Untergrenze As Integer, ByVal Obergrenze As Integer) As Double
+        Return Untergrenze + (Obergrenze - Untergrenze + 1) * CDbl(Rnd())
+    End Function
+
     ' Aufnahmeort der Setup Datei festlegen.
     ' Diese liegt im Verzeichnis AnwendungsDaten\Win-Ralrivia Bildschirmschoner
     Public Sub Pfad_XMLDatei()
