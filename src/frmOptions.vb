@@ -202,10 +202,10 @@ Public Class frmOptions
                            "Win-RalriviaSCR???.resources")
 
                 SCR_FullName = foundFile
-                ' 17 characters is "Win-RalriviaSCR" (14) plus the three-character number. This
+                ' 18 characters is "Win-RalriviaSCR" (15) plus the three-character number. This
                 ' drops ".resources", because the file-based resource manager appends that
                 ' extension to the base name itself.
-                SCR_Name = Mid(System.IO.Path.GetFileName(foundFile), 1, 17)
+                SCR_Name = Mid(System.IO.Path.GetFileName(foundFile), 1, 18)
                 SCR_Pfad = Path.GetDirectoryName(foundFile)
                 SCR_Extension = Path.GetExtension(foundFile)
 
