@@ -52,9 +52,9 @@ Partial Public Class frmMain
                 ' MainModule throws for processes that cannot be inspected. The empty Catch skips
                 ' those and checks the next process.
                 pfadDatei = proc.MainModule.FileName.ToLower
-                ' The leading backslash makes only a whole file name match. A file such as
+                ' The leading separator makes only a whole file name match. A file such as
                 ' "xwralrivia.exe" does not count.
-                isRunning = (pfadDatei.IndexOf("\" & sFilename.ToLower()) > 0)
+                isRunning = (pfadDatei.IndexOf(Path.DirectorySeparatorChar & sFilename.ToLower()) > 0)
                 If isRunning Then
                     blnResult = True
                     Exit For
@@ -202,7 +202,7 @@ Partial Public Class frmMain
             If CInt(Fahrzeugbild_Resource) = 0 Or CInt(Fahrzeugbild_Resource) = 6 Then
                 Fahrzeugbild_Resource = ""
             Else
-                Fahrzeugbild_Resource = My.Application.Info.DirectoryPath & "\Win-RalriviaSCR" & Fahrzeugbild_Resource
+                Fahrzeugbild_Resource = My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & "Win-RalriviaSCR" & Fahrzeugbild_Resource
                 If Not File.Exists(Fahrzeugbild_Resource & ".resources") Then Fahrzeugbild_Resource = ""
             End If
         End If
@@ -212,8 +212,8 @@ Partial Public Class frmMain
 
     Private Sub StandardResource_suchen()
         'Prüfen ob Resource vorhanden
-        If File.Exists(My.Application.Info.DirectoryPath & "\" & aktueller_SCR_Dateiname & ".resources") Then
-            rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(My.Application.Info.DirectoryPath & "\" & aktueller_SCR_Dateiname, ".", Nothing)
+        If File.Exists(My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & aktueller_SCR_Dateiname & ".resources") Then
+            rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & aktueller_SCR_Dateiname, ".", Nothing)
             ResourcenID = rm.GetObject("ResourcenID").ToString()
             If ResourcenID = aktuelle_ResourcenID Then
 

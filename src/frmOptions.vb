@@ -209,7 +209,7 @@ Public Class frmOptions
                 SCR_Pfad = Path.GetDirectoryName(foundFile)
                 SCR_Extension = Path.GetExtension(foundFile)
 
-                If SCR_Pfad.EndsWith("\") = False Then SCR_Pfad = SCR_Pfad & "\"
+                If SCR_Pfad.EndsWith(Path.DirectorySeparatorChar) = False Then SCR_Pfad = SCR_Pfad & Path.DirectorySeparatorChar
 
                 rm = ResourceManager.CreateFileBasedResourceManager(SCR_Pfad & SCR_Name, ".", Nothing)
                 Anzeigename = rm.GetObject("Anzeigename").ToString

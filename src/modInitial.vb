@@ -49,13 +49,13 @@ Module modInitial
 
     Public EE As Integer = 0
 
-    ' Rückgabe eines Strings, versehen mit einem Backslash am Ende.
+    ' Rückgabe eines Strings, versehen mit dem Pfadtrennzeichen am Ende.
     Public Function Backslash(ByVal Stringname As String) As String
-        ' Only non-empty input gets a trailing backslash. Empty input or Nothing is returned
+        ' Only non-empty input gets a trailing separator. Empty input or Nothing is returned
         ' unchanged.
         If Stringname > "" Then
-            If Not (Stringname.EndsWith("\")) Then
-                Stringname &= "\"
+            If Not (Stringname.EndsWith(IO.Path.DirectorySeparatorChar)) Then
+                Stringname &= IO.Path.DirectorySeparatorChar
             End If
         End If
         Return Stringname
@@ -77,7 +77,7 @@ Module modInitial
         Else
             Aplikationspfad = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
         End If
-        ' Applied before and after appending, so the path always ends in "\" and Setupdatei or
+        ' Applied before and after appending, so the path always ends in the separator and Setupdatei or
         ' UserBildDatei can be appended directly.
         Aplikationspfad = Backslash(Aplikationspfad)
         Aplikationspfad &= Datenverzeichnis
