@@ -106,12 +106,13 @@ Public Class EinstellungenTests
             d.ComboBox1.SelectedItem = "User-Bildschirmschoner"
             d.TextBox1.Text = "Vierzehn Zeich"
             Assert.Equal(Color.LightYellow, d.TextBox1.BackColor)
+
+            d.TextBox1.Text = "Fünfzehn Zeiche"
+            Assert.Equal(Control.DefaultBackColor, d.TextBox1.BackColor)
             Assert.NotNull(d.PictureBox1.Image)
             Assert.Equal(Farbe(d.ImageList1.Images(0), 5, 5), Farbe(d.PictureBox2.BackgroundImage, 5, 5))
 
-            d.TextBox1.Text = "Fünfzehn Zeiche"
             d.PicLoad.PerformClick()
-            Assert.Equal(Control.DefaultBackColor, d.TextBox1.BackColor)
             Assert.Null(d.PictureBox1.Image)
             Assert.Equal(Farbe(d.ImageList1.Images(1), 5, 5), Farbe(d.PictureBox2.BackgroundImage, 5, 5))
         Finally
