@@ -8,12 +8,16 @@ Public Class StartTests
         Neue_Umgebung()
     End Sub
 
-    <Fact>
-    Public Sub Schalter_c_oeffnet_die_Einstellungen()
-        Dim p As Process = Programm_starten("/c")
+    <Theory>
+    <InlineData("/c", False)>
+    <InlineData("", True)>
+    Public Sub Schalter_c_oder_Strg_ohne_Schalter_oeffnet_die_Einstellungen(ByVal Schalter As String, ByVal Strg As Boolean)
+        If Strg Then Ausgabe("xdotool", "keydown ctrl")
+        Dim p As Process = Programm_starten(Schalter)
         Try
             Assert.NotEqual("", Fenster("Einstellungen Win-Ralrivia Bildschirmschoner"))
         Finally
+            If Strg Then Ausgabe("xdotool", "keyup ctrl")
             Beenden(p)
         End Try
     End Sub
