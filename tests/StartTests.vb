@@ -24,12 +24,16 @@ Public Class StartTests
 
     <Fact>
     Public Sub Eine_Taste_beendet_den_Bildschirmschoner()
+        ' Die Taste geht an das Fenster unter der Maus: oben rechts erscheint nach dem Einblenden der drehende Name.
+        Dim Leer As String = Ausgabe("xdotool", "mousemove " & (Screen.PrimaryScreen.Bounds.Width - 40) & " 40 getmouselocation")
         Dim p As Process = Programm_starten("/s")
         Try
-            ' Nach dem Einblenden steht der drehende Name oben rechts; die Taste geht an das Fenster unter der Maus.
-            Threading.Thread.Sleep(9000)
+            Dim Bis As Date = Now.AddSeconds(30)
+            Do While Ausgabe("xdotool", "getmouselocation") = Leer And Now < Bis
+                Threading.Thread.Sleep(200)
+            Loop
             Assert.False(p.HasExited)
-            Ausgabe("xdotool", "mousemove " & (Screen.PrimaryScreen.Bounds.Width - 40) & " 40 key a")
+            Ausgabe("xdotool", "key a")
             Assert.True(p.WaitForExit(5000))
         Finally
             Beenden(p)
@@ -43,9 +47,14 @@ Public Class StartTests
         Try
             Dim Nummer As String = Ausgabe("timeout", "20 xdotool search --sync --class xlogo").Split(CChar(vbLf))(0)
             p = Programm_starten("/p " & Nummer)
-            Threading.Thread.Sleep(5000)
-            Dim Baum As String = Ausgabe("xwininfo", "-children -id " & Nummer)
-            Assert.Contains("320x240+0+0", Baum)
+            ' Die Zeile des Kindfensters frmPreview in der Liste der Kinder des Gastgebers.
+            Dim Vorschau As Func(Of String) = Function() Ausgabe("xwininfo", "-children -id " & Nummer).Split(CChar(vbLf)).FirstOrDefault(Function(z) z.Contains("""frmPreview"""))
+            Dim Bis As Date = Now.AddSeconds(20)
+            Do While Vorschau() Is Nothing And Now < Bis
+                Threading.Thread.Sleep(200)
+            Loop
+            Threading.Thread.Sleep(1000)
+            Assert.Contains("320x240+0+0", Vorschau())
         Finally
             If p IsNot Nothing Then Beenden(p)
             Beenden(Gastgeber)
