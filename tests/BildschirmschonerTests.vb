@@ -72,14 +72,19 @@ Public Class BildschirmschonerTests
     <InlineData("2027-01-01", "False False False False True")>
     <InlineData("2027-01-02", "False False False False False")>
     Public Sub Die_Feiertage_gelten_an_ihren_Tagen(ByVal Tag As String, ByVal Ostern_Halloween_Karneval_Weihnachten_Neujahr As String)
-        Assert.Equal(Ostern_Halloween_Karneval_Weihnachten_Neujahr, Ausgabe("faketime", "'" & Tag & " 12:00:00' mono """ & Path.Combine(Programmordner, "WinRalriviaBildschirmschoner.Tests.exe") & """ Feiertage"))
+        Assert.Equal(Ostern_Halloween_Karneval_Weihnachten_Neujahr, Am_Tag(Tag, "Feiertage"))
     End Sub
+
+    ' Was Main dieser Tests-Exe unter faketime an jenem Tag ausgibt.
+    Private Function Am_Tag(ByVal Tag As String, ByVal Frage As String) As String
+        Return Ausgabe("faketime", "'" & Tag & " 12:00:00' mono """ & GetType(Hilfen).Assembly.Location & """ " & Frage)
+    End Function
 
     <Fact>
     Public Sub An_Ostern_traegt_der_Zug_die_Osterladung()
         Dim Standard = Resources.ResourceManager.CreateFileBasedResourceManager(Path.Combine(Programmordner, aktueller_SCR_Dateiname), ".", Nothing)
         Dim Osterladung As Color = Farbe(CType(Standard.GetObject("OsternLadung"), Image), 30, 20)
-        Assert.Equal(Osterladung.ToArgb.ToString("X8"), Ausgabe("faketime", "'2027-03-28 12:00:00' mono """ & Path.Combine(Programmordner, "WinRalriviaBildschirmschoner.Tests.exe") & """ Ladung"))
+        Assert.Equal(Osterladung.ToArgb.ToString("X8"), Am_Tag("2027-03-28", "Ladung"))
     End Sub
 
 End Class
