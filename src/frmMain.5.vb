@@ -215,8 +215,9 @@ Partial Public Class frmMain
             Dim EstereggJeweils As Integer
             Dim Plazierungszaehler As Integer
             ' Splits the blocks into equal slots, one surprise per slot. For example, 100 blocks
-            ' with 3 + 2 surprises gives slots of 20 starting at 1, 21, 41, 61 and 81.
-            EstereggJeweils = (Blockanzahl \ (AnzahlEsteregg + AnzahlEsteregg2))
+            ' with 3 + 2 surprises gives slots of 20 starting at 1, 21, 41, 61 and 81. A slot holds
+            ' at least one block, so with more surprises than blocks each block gets one.
+            EstereggJeweils = Math.Max(1, Blockanzahl \ Math.Max(1, AnzahlEsteregg + AnzahlEsteregg2))
 
             Randomize()
             For Schleife_A = 1 To Blockanzahl - (Blockanzahl Mod EstereggJeweils) Step EstereggJeweils
@@ -233,6 +234,9 @@ Partial Public Class frmMain
                 ElseIf EE = 2 And AnzahlEsteregg2 = 0 And AnzahlEsteregg > 0 Then
                     AnzahlEsteregg = AnzahlEsteregg - 1
                     EE = 1
+                Else
+                    ' Both types are used up, so the slots that are left stay empty.
+                    Exit For
                 End If
 
                 ' Places the surprise at a random index inside the current slot.
@@ -345,7 +349,7 @@ Partial Public Class frmMain
 
             Me.Refresh()
 
-            If Not WDPLogo_Abspann Then
+            If Not WDPLogo_Abspann Or IsNothing(WDP_Logo.BackgroundImage) Then
                 ' Moves up 1 px every 60 ms until the label is fully above the panel top.
                 For Abspannschleife = Panel1.Height To -(Label1.Height) Step -1
                     Label1.Location = New Point(Abspann_X_Text, Abspannschleife)

@@ -108,7 +108,10 @@ Public Class frmUhr
                                 HG_rectSource, _
                                 GraphicsUnit.Pixel)
 
+        ' The face of the last tick is released once the new one is shown.
+        Dim AlteUhr As Image = ZeigerUhr.BackgroundImage
         ZeigerUhr.BackgroundImage = HGruende
+        If AlteUhr IsNot Nothing Then AlteUhr.Dispose()
 
 
         ' Endkappe (auch LineCaps möglich)
@@ -173,6 +176,9 @@ Public Class frmUhr
                                 GraphicsUnit.Pixel)
 
         ZeigerUhr.BackgroundImage = HGruende
+        Uhr_gr.Dispose()
+        HGruende_gr.Dispose()
+        Uhr.Dispose()
 
     End Sub
 

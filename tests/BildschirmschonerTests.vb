@@ -28,6 +28,51 @@ Public Class BildschirmschonerTests
         End Try
     End Sub
 
+    ' Die Überraschungen werden auf die Blöcke verteilt, bevor der erste Block kommt. Mehr als
+    ' Blöcke sind, bekommt jeder Block eine; keine übrig (wie nach einer Runde), keiner.
+    <Theory>
+    <InlineData(9, True)>
+    <InlineData(0, False)>
+    Public Sub Die_Ueberraschungen_verteilen_sich_auf_die_Bloecke(ByVal Anzahl As Integer, ByVal Gezeigt As Boolean)
+        Dim f As frmMain = Bis_zum_ersten_Bild()
+        Try
+            AnzahlEsteregg = Anzahl
+            AnzahlEsteregg2 = 0
+            AddHandler f.Zug.BackgroundImageChanged, Sub() Throw New Halt
+            Assert.Throws(Of Halt)(Sub() f.Gleisplan_zeichnen())
+            Assert.Equal(Gezeigt, Application.OpenForms.OfType(Of frmEsteregg).Any())
+        Finally
+            For Each Offen As Form In Application.OpenForms.Cast(Of Form).ToList()
+                Offen.Close()
+            Next
+            f.Dispose()
+        End Try
+    End Sub
+
+    ' Ohne Logo läuft der Abspann mit dem Text allein.
+    <Fact>
+    Public Sub Der_Abspann_laeuft_auch_ohne_Logo()
+        Dim f As frmMain = Bis_zum_ersten_Bild()
+        Try
+            f.WDP_Logo.BackgroundImage = Nothing
+            AddHandler f.Label1.LocationChanged, Sub() If f.Label1.Top < f.Panel1.Height Then Throw New Halt
+            Dim Abspann = GetType(frmMain).GetMethod("Abspann", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.IsType(Of Halt)(Assert.Throws(Of Reflection.TargetInvocationException)(Function() Abspann.Invoke(f, Nothing)).InnerException)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Die_Uhr_gibt_das_Bild_des_letzten_Takts_frei()
+        Using Uhr As New frmUhr
+            Uhr.Uhr_zeichnen()
+            Dim Vorher As Image = Uhr.ZeigerUhr.BackgroundImage
+            Uhr.Uhr_zeichnen()
+            Assert.Throws(Of ArgumentException)(Function() Vorher.Width)
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("zu kurzer Text", "006")>
     <InlineData("alle", "001 006")>
