@@ -94,6 +94,7 @@ Partial Public Class frmMain
                     If settingsReader.LocalName = "Fahrzeugbild" Then Fahrzeugbild = settingsReader.ReadElementString()
                 End If
             End While
+            settingsReader.Close()
         End If
         If IsAppRunning("wralrivia.exe") And WDP_aktiv Then
             ' Close alone would let the rest of Load run, so End stops the program right away.
@@ -214,8 +215,9 @@ Partial Public Class frmMain
         'Prüfen ob Resource vorhanden
         If File.Exists(My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & aktueller_SCR_Dateiname & ".resources") Then
             rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & aktueller_SCR_Dateiname, ".", Nothing)
-            ResourcenID = rm.GetObject("ResourcenID").ToString()
-            If ResourcenID = aktuelle_ResourcenID Then
+            ' Read into its own variable, so ResourcenID keeps the ID of the file that Load read.
+            Dim StandardID As String = rm.GetObject("ResourcenID").ToString()
+            If StandardID = aktuelle_ResourcenID Then
 
                 StandardRes = True
             End If

@@ -211,7 +211,9 @@ Partial Public Class frmMain
         Schienenbild.BackgroundImage = rm_Fahrzeugbild.GetObject("Schiene")
         ' A screen-wide strip one rail tile high, with its resolution taken from the Schienenbild
         ' control.
-        Tempbild_Schiene = New Bitmap(ScreenBreite, Schienenbild.BackgroundImage.Height, Schienenbild.CreateGraphics)
+        Using Aufloesung As Graphics = Schienenbild.CreateGraphics
+            Tempbild_Schiene = New Bitmap(ScreenBreite, Schienenbild.BackgroundImage.Height, Aufloesung)
+        End Using
         Tempgrafik_Schiene = Graphics.FromImage(Tempbild_Schiene)
         Tempgrafik_Schiene.Clear(Color.White)
         Dim Zielrechteck_Schiene As New Rectangle(0, 0, Schienenbild.BackgroundImage.Width, Schienenbild.BackgroundImage.Height)
@@ -512,12 +514,16 @@ Partial Public Class frmMain
             Abladen_L_Takt8.BackgroundImage = ZoomImage(Abladen_L_Takt8.BackgroundImage, Lokbreite, Lokhoehe)
         End If
         'Bild und Grafik zum Überlagern und Graphics-Objekte bereitstellen
-        TempBild_Gleisplan = New Bitmap(ScreenBreite, ScreenHoehe, Gleisbild.CreateGraphics)
+        Using Aufloesung As Graphics = Gleisbild.CreateGraphics
+            TempBild_Gleisplan = New Bitmap(ScreenBreite, ScreenHoehe, Aufloesung)
+        End Using
         ' One working bitmap covers the whole screen for the plan and one is a strip one cell high
         ' for the train. Zug is sized to that strip, so this block must follow the Wuerfelhoehe
         ' calculation.
         TempGrafik_Gleisplan = Graphics.FromImage(TempBild_Gleisplan)
-        TempBild_Lok = New Bitmap(ScreenBreite, Wuerfelhoehe, Lokbild_R_Takt1.CreateGraphics)
+        Using Aufloesung As Graphics = Lokbild_R_Takt1.CreateGraphics
+            TempBild_Lok = New Bitmap(ScreenBreite, Wuerfelhoehe, Aufloesung)
+        End Using
         TempGrafik_Lok = Graphics.FromImage(TempBild_Lok)
         Zug.Height = Wuerfelhoehe
         Zug.Width = ScreenBreite

@@ -274,7 +274,10 @@ Partial Public Class frmMain
                 ' Ladungshoehe.
                 Dim source6 = New Rectangle(X_Wert * Wuerfelbreite, Y_Wert * Wuerfelhoehe, Wuerfelbreite, Wuerfelhoehe)
                 Dim dest6 = New Rectangle(0, 0, Ladungsbreite, Ladungshoehe)
-                Dim LadungBild As Bitmap = New Bitmap(Ladungsbreite, Ladungshoehe, Gleisbild.CreateGraphics)
+                Dim LadungBild As Bitmap
+                Using Aufloesung As Graphics = Gleisbild.CreateGraphics
+                    LadungBild = New Bitmap(Ladungsbreite, Ladungshoehe, Aufloesung)
+                End Using
                 TempGra = Graphics.FromImage(LadungBild)
                 TempGra.Clear(Color.White)
                 TempGra.DrawImage(Gleisbild.BackgroundImage, dest6, source6, GraphicsUnit.Pixel)

@@ -249,7 +249,9 @@ Partial Public Class frmMain
 						RotateBitmap = New Bitmap(LadungBMP.BackgroundImage)
 						' Right uses 360 minus the angle and left uses the angle itself, so one
 						' table tilts the load in mirrored sense for both directions.
+						If LadungRotateBMP.BackgroundImage IsNot Nothing Then LadungRotateBMP.BackgroundImage.Dispose() ' Releases the last frame's picture.
 						LadungRotateBMP.BackgroundImage = Rotate_Bitmap(RotateBitmap, 360 - WinkelAbladen(i - 1), 1)
+						RotateBitmap.Dispose()
 						
 						' Sized from the rotated bitmap, whose size can differ from Ladungsbreite
 						' by Ladungshoehe.
@@ -285,7 +287,9 @@ Partial Public Class frmMain
 					If Ladung_anzeigen = True Then
 						'LadungBMP rotieren
 						RotateBitmap = New Bitmap(LadungBMP.BackgroundImage)
+						If LadungRotateBMP.BackgroundImage IsNot Nothing Then LadungRotateBMP.BackgroundImage.Dispose() ' Releases the last frame's picture.
 						LadungRotateBMP.BackgroundImage = Rotate_Bitmap(RotateBitmap, WinkelAbladen(i - 1), 1)
+						RotateBitmap.Dispose()
 						
 						Dim Ladung_Quelle_rotate_2 As Rectangle = New Rectangle(0, 0, LadungRotateBMP.BackgroundImage.Width, LadungRotateBMP.BackgroundImage.Height)
 						' Mirrored like the driving cargo: Merker 280, LokBreite 100, xPosAbladen

@@ -31,7 +31,7 @@ Public Class frmPreview
 
         ' Starting one pixel further left than the picture is wide keeps PictureBox2 fully hidden
         ' on the first tick.
-        xPic = -(PictureBox3.BackgroundImage.Width + 1)
+        xPic = -(PictureBox2.BackgroundImage.Width + 1)
         Richtung = True
         Timer1.Enabled = True
 

@@ -32,13 +32,15 @@ Module modFeiertage
         End If
 
         'Hat "Ostersonntag" den Rückgabewert True?
-        If Now.Month = g And Now.Day = d - 2 Then
+        ' DateSerial carries a day before the 1st or after the month's end into the next month, so
+        ' Good Friday on 30 March still counts when Easter falls on 1 April.
+        If Today = DateSerial(j, g, d - 2) Then
             Return True
-        ElseIf Now.Month = g And Now.Day = d - 1 Then
+        ElseIf Today = DateSerial(j, g, d - 1) Then
             Return True
-        ElseIf Now.Month = g And Now.Day = d Then
+        ElseIf Today = DateSerial(j, g, d) Then
             Return True
-        ElseIf Now.Month = g And Now.Day = d + 1 Then
+        ElseIf Today = DateSerial(j, g, d + 1) Then
             Return True
         Else
             Return False
