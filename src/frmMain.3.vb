@@ -115,6 +115,7 @@ Partial Public Class frmMain
         If File.Exists(Save_Dateiname & ".resources") Then
             rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(Save_Dateiname, ".", Nothing)
             ResourcenID = rm.GetObject("ResourcenID").ToString()
+            rm.ReleaseAllResources()
             'Aktuelle ResourcenID
             If ResourcenID = "USE" And UserResource_anzeigen = True Then
                 UserRes = True
@@ -157,6 +158,7 @@ Partial Public Class frmMain
                 ResNameAll(i) = (Mid$(foundFile, 1, (Len(foundFile) - 10)))
                 rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(ResNameAll((i)), ".", Nothing)
                 ResourcenID = rm.GetObject("ResourcenID").ToString()
+                rm.ReleaseAllResources()
 
                 ResNameAllPlay(i) = False
                 If (ResourcenID = "USE" And UserResource_anzeigen = True) And (UserRes Or AlleRes Or EgalRes) Then
@@ -217,6 +219,7 @@ Partial Public Class frmMain
             rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & aktueller_SCR_Dateiname, ".", Nothing)
             ' Read into its own variable, so ResourcenID keeps the ID of the file that Load read.
             Dim StandardID As String = rm.GetObject("ResourcenID").ToString()
+            rm.ReleaseAllResources()
             If StandardID = aktuelle_ResourcenID Then
 
                 StandardRes = True
@@ -277,6 +280,8 @@ Partial Public Class frmMain
                 Call Res_lesen()
 
                 Call Gleisplan_zeichnen()
+                rm.ReleaseAllResources()
+                rm_Fahrzeugbild.ReleaseAllResources()
 
             End If
 

@@ -218,6 +218,7 @@ Public Class frmOptions
                 Select_Resource(DateiIndex) = SCR_Pfad & SCR_Name
 
                 Dim str As String = rm.GetObject("ResourcenID").ToString
+                rm.ReleaseAllResources()
 
                 Select Case str
 
