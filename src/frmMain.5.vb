@@ -21,10 +21,15 @@ Partial Public Class frmMain
     ''' Returns a new bitmap of size b by h, so the caller's image is left as it is.
     ''' </summary>
     Public Function ZoomImage(ByVal img As Image, ByVal b As Integer, ByVal h As Integer) As Image
-        Dim thumb As New Bitmap(img, b, h)
-        Dim g As Graphics = Graphics.FromImage(thumb)
-
-        g.InterpolationMode = InterpolationMode.HighQualityBicubic
+        Dim thumb As New Bitmap(b, h)
+        Using g As Graphics = Graphics.FromImage(thumb)
+            g.InterpolationMode = InterpolationMode.HighQualityBicubic
+            ' The edge pixels are mirrored outward, so the scaled edges stay opaque.
+            Using Rand As New ImageAttributes
+                Rand.SetWrapMode(WrapMode.TileFlipXY)
+                g.DrawImage(img, New Rectangle(0, 0, b, h), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, Rand)
+            End Using
+        End Using
 
         Return thumb
     End Function

@@ -432,11 +432,17 @@ Public Class frmOptions
     ''' </summary>
     Public Function ZoomImage(ByVal img As Image, ByVal b As Integer, ByVal h As Integer) As Image
 
-        Dim bmp As New Bitmap(img, b, h)
+        Dim bmp As New Bitmap(b, h)
         Dim g As Graphics
 
         g = Graphics.FromImage(bmp)
         g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        ' The edge pixels are mirrored outward, so the stretched edges stay opaque.
+        Dim Rand As New Imaging.ImageAttributes
+        Rand.SetWrapMode(Drawing2D.WrapMode.TileFlipXY)
+        g.DrawImage(img, New Rectangle(0, 0, b, h), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, Rand)
+        Rand.Dispose()
+        g.Dispose()
         Return bmp
 
     End Function
