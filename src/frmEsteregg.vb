@@ -122,6 +122,7 @@ Public Class frmEsteregg
                 ' offset (xTemp, yTemp) and drawn at (0, 0), so it shifts up-left as the offset
                 ' grows.
                 grafikTiefe.DrawImage(bitmapEcke, Rechteck_Quelle, Rechteck_Ziel, GraphicsUnit.Pixel)
+                If BackgroundImage IsNot Nothing Then BackgroundImage.Dispose() ' Releases the last tick's picture.
                 BackgroundImage = bitmapTiefe
 
             Else
@@ -129,6 +130,7 @@ Public Class frmEsteregg
                 'Ende der Aufrollanimation
                 Dim Rechteck_Ziel As New Rectangle(XY_Koordinate - 1, XY_Koordinate - 1, X_Ecke, Y_Ecke)
                 grafikTiefe.DrawImage(bitmapEcke, Rechteck_Quelle, Rechteck_Ziel, GraphicsUnit.Pixel)
+                If BackgroundImage IsNot Nothing Then BackgroundImage.Dispose() ' Releases the last tick's picture.
                 BackgroundImage = bitmapTiefe
                 ' With both flags False, ticks during the pause draw nothing.
                 Aufklappen = False
@@ -150,6 +152,7 @@ Public Class frmEsteregg
                 'Zusammenrollen
                 Dim Rechteck_Ziel As New Rectangle(xTemp, yTemp, X_Ecke, Y_Ecke)
                 grafikTiefe.DrawImage(bitmapEcke, Rechteck_Quelle, Rechteck_Ziel, GraphicsUnit.Pixel)
+                If BackgroundImage IsNot Nothing Then BackgroundImage.Dispose() ' Releases the last tick's picture.
                 BackgroundImage = bitmapTiefe
 
             Else
@@ -160,6 +163,7 @@ Public Class frmEsteregg
             End If
         End If
         grafikTiefe.Dispose()
+        If BackgroundImage IsNot bitmapTiefe Then bitmapTiefe.Dispose() ' A tick that shows nothing new keeps no copy.
     End Sub
 
 

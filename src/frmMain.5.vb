@@ -96,6 +96,7 @@ Partial Public Class frmMain
             ' Stored positions are scaled by FaktorX and FaktorY to the current picture size.
             oGraphic.DrawString(Gleisplanname, MyFont, myBrush, xPos_Gleisplanname * FaktorX, yPos_Gleisplanname * FaktorY)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
 
         If Username_anzeigen Then
@@ -103,6 +104,7 @@ Partial Public Class frmMain
             oGraphic = Graphics.FromImage(oBitmap)
             oGraphic.DrawString(Username, MyFont, myBrush, xPos_Username * FaktorX, yPos_Username * FaktorY)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
 
         If Zugname_anzeigen Then
@@ -110,7 +112,10 @@ Partial Public Class frmMain
             oGraphic = Graphics.FromImage(oBitmap)
             oGraphic.DrawString(Zugname, MyFont, myBrush, xPos_Zugname * FaktorX, yPos_Zugname * FaktorY)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
+        MyFont.Dispose()
+        myBrush.Dispose()
 
     End Sub 'Text_schreiben
 
@@ -124,6 +129,7 @@ Partial Public Class frmMain
             oGraphic = Graphics.FromImage(oBitmap)
             oGraphic.DrawImage(WDP_Logo.BackgroundImage, dest, source, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
 
         If Not IsNothing(Logo2.BackgroundImage) And Logo2_anzeigen Then
@@ -133,6 +139,7 @@ Partial Public Class frmMain
             oGraphic = Graphics.FromImage(oBitmap)
             oGraphic.DrawImage(Logo2.BackgroundImage, dest2, source2, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
 
         If Not IsNothing(Logo3.BackgroundImage) And Logo3_anzeigen Then
@@ -142,6 +149,7 @@ Partial Public Class frmMain
             oGraphic = Graphics.FromImage(oBitmap)
             oGraphic.DrawImage(Logo3.BackgroundImage, dest3, source3, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
 
         If Not IsNothing(Logo4.BackgroundImage) And Logo4_anzeigen Then
@@ -151,6 +159,7 @@ Partial Public Class frmMain
             oGraphic = Graphics.FromImage(oBitmap)
             oGraphic.DrawImage(Logo4.BackgroundImage, dest4, source4, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
+            oGraphic.Dispose()
         End If
 
     End Sub 'WDPLogo_zeichnen
@@ -286,6 +295,8 @@ Partial Public Class frmMain
                 TempGra = Graphics.FromImage(LadungBild)
                 TempGra.Clear(Color.White)
                 TempGra.DrawImage(Gleisbild.BackgroundImage, dest6, source6, GraphicsUnit.Pixel)
+                TempGra.Dispose()
+                If LadungBMP.BackgroundImage IsNot Nothing Then LadungBMP.BackgroundImage.Dispose() ' Releases the last block's picture.
                 LadungBMP.BackgroundImage = LadungBild
             End If
 

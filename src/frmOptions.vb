@@ -231,7 +231,10 @@ Public Class frmOptions
                         TextBox1.Text = UserText
                         If File.Exists(Aplikationspfad & UserBildDatei) Then
                             Dim strm As New FileStream(Aplikationspfad & UserBildDatei, FileMode.Open)
-                            PictureBox1.BackgroundImage = New Bitmap(strm)
+                            ' A copy, since a bitmap read from a stream needs that stream for its whole life.
+                            Using Gespeichert As New Bitmap(strm)
+                                PictureBox1.BackgroundImage = New Bitmap(Gespeichert)
+                            End Using
                             strm.Close()
                         End If
                         ' USE and 006 share one vehicle slot, and USE wins in either order: if 006
@@ -457,8 +460,10 @@ Public Class frmOptions
             F = OpenFileDialog1.FileName
             PictureBox1.BackgroundImage = Image.FromFile(F)
 
-            ' Stretches the file's picture to the chosen monitor's full resolution.
-            PictureBox1.BackgroundImage = ZoomImage(PictureBox1.BackgroundImage, ScreenBreite, ScreenHoehe)
+            ' Stretches the file's picture to the chosen monitor's full resolution and releases the file.
+            Dim Datei_Bild As Image = PictureBox1.BackgroundImage
+            PictureBox1.BackgroundImage = ZoomImage(Datei_Bild, ScreenBreite, ScreenHoehe)
+            Datei_Bild.Dispose()
 
             User_Bild_change = True
         End If
@@ -529,7 +534,9 @@ Public Class frmOptions
 
             g.DrawLine(Pens.Red, 0, 0, PictureBox1.Width, PictureBox1.Height)
             g.DrawLine(Pens.Red, 0, PictureBox1.Height, PictureBox1.Width, 0)
+            g.Dispose()
 
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose() ' Releases the last cross.
             PictureBox1.Image = img
             PictureBox1.Refresh()
         Else
