@@ -103,7 +103,7 @@ Public Class frmEsteregg
         'Bitmap und Ecke initialisieren
         Dim bitmapTiefe As New Bitmap(bitmapSchablone)
         Dim grafikTiefe As Graphics = Graphics.FromImage(bitmapTiefe)
-        Dim Rechteck_Quelle As New Rectangle(0, 0, X_Ecke, Y_Ecke)
+        Dim Rechteck_Ziel As New Rectangle(0, 0, X_Ecke, Y_Ecke)
 
         'Aufrollen
         If Aufklappen Then
@@ -117,19 +117,19 @@ Public Class frmEsteregg
                 yTemp += Stepweite
 
                 'Aufrollen
-                Dim Rechteck_Ziel As New Rectangle(xTemp, yTemp, X_Ecke, Y_Ecke)
+                Dim Rechteck_Quelle As New Rectangle(xTemp, yTemp, X_Ecke, Y_Ecke)
                 ' The overload is DrawImage(image, dest, source, unit): the corner is read from
                 ' offset (xTemp, yTemp) and drawn at (0, 0), so it shifts up-left as the offset
                 ' grows.
-                grafikTiefe.DrawImage(bitmapEcke, Rechteck_Quelle, Rechteck_Ziel, GraphicsUnit.Pixel)
+                grafikTiefe.DrawImage(bitmapEcke, Rechteck_Ziel, Rechteck_Quelle, GraphicsUnit.Pixel)
                 If BackgroundImage IsNot Nothing Then BackgroundImage.Dispose() ' Releases the last tick's picture.
                 BackgroundImage = bitmapTiefe
 
             Else
 
                 'Ende der Aufrollanimation
-                Dim Rechteck_Ziel As New Rectangle(XY_Koordinate - 1, XY_Koordinate - 1, X_Ecke, Y_Ecke)
-                grafikTiefe.DrawImage(bitmapEcke, Rechteck_Quelle, Rechteck_Ziel, GraphicsUnit.Pixel)
+                Dim Rechteck_Quelle As New Rectangle(XY_Koordinate - 1, XY_Koordinate - 1, X_Ecke, Y_Ecke)
+                grafikTiefe.DrawImage(bitmapEcke, Rechteck_Ziel, Rechteck_Quelle, GraphicsUnit.Pixel)
                 If BackgroundImage IsNot Nothing Then BackgroundImage.Dispose() ' Releases the last tick's picture.
                 BackgroundImage = bitmapTiefe
                 ' With both flags False, ticks during the pause draw nothing.
@@ -150,8 +150,8 @@ Public Class frmEsteregg
                 yTemp -= Stepweite
 
                 'Zusammenrollen
-                Dim Rechteck_Ziel As New Rectangle(xTemp, yTemp, X_Ecke, Y_Ecke)
-                grafikTiefe.DrawImage(bitmapEcke, Rechteck_Quelle, Rechteck_Ziel, GraphicsUnit.Pixel)
+                Dim Rechteck_Quelle As New Rectangle(xTemp, yTemp, X_Ecke, Y_Ecke)
+                grafikTiefe.DrawImage(bitmapEcke, Rechteck_Ziel, Rechteck_Quelle, GraphicsUnit.Pixel)
                 If BackgroundImage IsNot Nothing Then BackgroundImage.Dispose() ' Releases the last tick's picture.
                 BackgroundImage = bitmapTiefe
 

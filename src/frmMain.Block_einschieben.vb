@@ -16,24 +16,23 @@ Partial Public Class frmMain
 	Private Sub Block_einschieben(ByVal richtung As Integer)
 		'Runterfahren und einschieben des Blocks auf mehr als eine Position
 		Dim Moving, i As Integer
-		' DrawImage takes the destination rectangle before the source. Ziel_lok is therefore the
-		' whole sprite as source, and Quelle_lok is the destination whose X moves every frame.
-		Dim Quelle_lok As Rectangle = New Rectangle(0, 0, TempBild_Lok.Width, TempBild_Lok.Height)
+		' Quelle_lok is the whole sprite, and Ziel_lok is the destination whose X moves every
+		' frame.
 		Dim Ziel_lok As Rectangle = New Rectangle(0, 0, TempBild_Lok.Width, TempBild_Lok.Height)
+		Dim Quelle_lok As Rectangle = New Rectangle(0, 0, TempBild_Lok.Width, TempBild_Lok.Height)
 		Dim Quelle_Schiene As Rectangle = New Rectangle(0, 0, Schienenbild.BackgroundImage.Width, Schienenbild.BackgroundImage.Height)
 		' The rail is bottom-aligned in the loco strip: Lokhoehe 60 and Schienenhoehe 8 put it at
 		' y 52.
 		Dim Ziel_Schiene As Rectangle = New Rectangle(0, Lokhoehe - Schienenhoehe, Schienenbild.BackgroundImage.Width, Schienenbild.BackgroundImage.Height)
 		Dim Quelle_ladung As Rectangle = New Rectangle(0, 0, Ladungsbreite, Ladungshoehe)
-		' Used as the source, with Quelle_Gleisplan as the destination. Row Y_Wert of the plan is
-		' copied to the top of TempBild_Lok: Y_Wert 3 with Wuerfelhoehe 40 copies plan rows 120 to
-		' 159.
-		Dim Ziel_Gleisplan As Rectangle = New Rectangle(0, Y_Wert * Wuerfelhoehe, ScreenBreite, Wuerfelhoehe)
-		Dim Quelle_Gleisplan As Rectangle = New Rectangle(0, 0, ScreenBreite, Wuerfelhoehe)
+		' Row Y_Wert of the plan is copied to the top of TempBild_Lok: Y_Wert 3 with Wuerfelhoehe
+		' 40 copies plan rows 120 to 159.
+		Dim Quelle_Gleisplan As Rectangle = New Rectangle(0, Y_Wert * Wuerfelhoehe, ScreenBreite, Wuerfelhoehe)
+		Dim Ziel_Gleisplan As Rectangle = New Rectangle(0, 0, ScreenBreite, Wuerfelhoehe)
 		
 		' Clears TempBild_Lok to this row before it is shown, so the first visible frame cannot
 		' show a loco left over from an earlier run.
-		TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+		TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 		
 		Zug.BackgroundImage = TempBild_Lok
 		' The control stays at X 0 over the whole row, and movement is drawn inside the bitmap.
@@ -54,10 +53,10 @@ Partial Public Class frmMain
 				' frames position the cargo from Merker instead of Moving.
 				Merker = Moving 'Wert merken
 				
-				TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+				TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 				
 				'Der StartPunkt für Lok wird beim jedem Schleifen-Durchlauf anders gesetzt
-				Quelle_lok.X = Moving
+				Ziel_lok.X = Moving
 				
 				' Schienenebene False draws the rail under the loco here. True draws it over the
 				' loco after the sprite.
@@ -78,35 +77,35 @@ Partial Public Class frmMain
 					
 					Case 0
 						'1.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 1
 						'2.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 2
 						'3.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 3
 						'4.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 4
 						'5.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 5
 						'6.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 6
 						'7.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 					Case 7
 						'8.Takt
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 						
 				End Select 'select case
 				
@@ -124,13 +123,13 @@ Partial Public Class frmMain
 				
 			Next Moving
 			
-			' Quelle_lok.X still holds the last drawn X, so the standing frame 1 lands where the
+			' Ziel_lok.X still holds the last drawn X, so the standing frame 1 lands where the
 			' loop stopped. If the loop ran zero times, X is still 0 and Merker is not updated.
 			If Schienenebene = False Then
 				TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 			End If
 			
-			TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel) 'muss angezeigt bleiben
+			TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel) 'muss angezeigt bleiben
 			If Schienenebene = True Then
 				TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 			End If
@@ -147,10 +146,10 @@ Partial Public Class frmMain
 					Call Zeitmessung_On()
 					Merker = Moving 'Wert merken
 					
-					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 					
 					'Der StartPunkt für Lok wird beim jedem Schleifen-Durchlauf anders gesetzt
-					Quelle_lok.X = Moving
+					Ziel_lok.X = Moving
 					
 					If Schienenebene = False Then
 						TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
@@ -169,35 +168,35 @@ Partial Public Class frmMain
 						
 						Case 0
 							'1.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 1
 							'2.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 2
 							'3.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 3
 							'4.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 4
 							'5.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 5
 							'6.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 6
 							'7.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 						Case 7
 							'8.Takt
-							TempGrafik_Lok.DrawImage(Lokbild_L_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+							TempGrafik_Lok.DrawImage(Lokbild_L_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 							
 					End Select 'select case
 					
@@ -215,7 +214,7 @@ Partial Public Class frmMain
 				If Schienenebene = False Then
 					TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 				End If
-				TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel) 'muss angezeigt bleiben
+				TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel) 'muss angezeigt bleiben
 				If Schienenebene = True Then
 					TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 				End If
@@ -240,7 +239,7 @@ Partial Public Class frmMain
 			If richtung = 1 Then
 				For i=1 To Ablade_Animation
 					Call Zeitmessung_On()
-					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 					If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
 					
 					
@@ -261,14 +260,14 @@ Partial Public Class frmMain
 					End If
 					' The loco stands still while unloading. Takt_erhöhen is not called, so Takt
 					' is unchanged by these frames.
-					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					If Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 					'liegt über dem Zug
 					Zug.BackgroundImage = TempBild_Lok
@@ -281,7 +280,7 @@ Partial Public Class frmMain
 				For i=1 To Ablade_Animation
 					' beim Abladen: anderer AbladeBild - Animation
 					Call Zeitmessung_On()
-					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 					If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
 					
 					If Ladung_anzeigen = True Then
@@ -298,14 +297,14 @@ Partial Public Class frmMain
 						TempGrafik_Lok.DrawImage(LadungRotateBMP.BackgroundImage, Ladung_Ziel_rotate_2, Ladung_Quelle_rotate_2, GraphicsUnit.Pixel)
 					End If
 					' AbladeBild draufzeichnen
-					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					If Schienenebene Then _
 					TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 					Zug.BackgroundImage = TempBild_Lok
@@ -323,18 +322,17 @@ Partial Public Class frmMain
 		
 		'An der akt. Position einen Würfel Gleisbild malen zum Abladen
 		
-		Dim Gleisbild_Ziel_rect As Rectangle = New Rectangle(X_Wert * Wuerfelbreite, Y_Wert * Wuerfelhoehe, Wuerfelbreite, Wuerfelhoehe)
-		' Source and destination are the same cube, so argument order does not matter here. X_Wert
-		' 5 with Wuerfelbreite 40 covers x 200 to 239. Every later frame copies its background
-		' from TempBild_Gleisplan.
 		Dim Gleisbild_Quelle_rect As Rectangle = New Rectangle(X_Wert * Wuerfelbreite, Y_Wert * Wuerfelhoehe, Wuerfelbreite, Wuerfelhoehe)
+		' Source and destination are the same cube. X_Wert 5 with Wuerfelbreite 40 covers x 200 to
+		' 239. Every later frame copies its background from TempBild_Gleisplan.
+		Dim Gleisbild_Ziel_rect As Rectangle = New Rectangle(X_Wert * Wuerfelbreite, Y_Wert * Wuerfelhoehe, Wuerfelbreite, Wuerfelhoehe)
 		
-		TempGrafik_Gleisplan.DrawImage(Gleisbild.BackgroundImage, Gleisbild_Quelle_rect, Gleisbild_Ziel_rect, GraphicsUnit.Pixel)
+		TempGrafik_Gleisplan.DrawImage(Gleisbild.BackgroundImage, Gleisbild_Ziel_rect, Gleisbild_Quelle_rect, GraphicsUnit.Pixel)
 		
 		
 		'''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 		'den Zug unmittelbar am Würfel stehend malen  - aber nicht bewegen
-		TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel) ' liegt unter dem Zug
+		TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel) ' liegt unter dem Zug
 		
 		' From here on no cargo is drawn on the loco.
 		If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
@@ -342,33 +340,33 @@ Partial Public Class frmMain
 		' is no unload animation.
 		If Ablade_Animation = 0 Then
 			If richtung = 1 Then
-				TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+				TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 			ElseIf richtung = 0 Then 
-				TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+				TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 			End If
 			
 		Else
 			If richtung = 1 Then
 				' beim Abladen: anderer AbladeBild - Animation (1.TaktBild)
 				' AbladeBild draufzeichnen
-				If Ablade_Animation = 1 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 2 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 3 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 4 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 5 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 6 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 7 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 8 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 1 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 2 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 3 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 4 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 5 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 6 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 7 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 8 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 			ElseIf richtung = 0 Then 
 				' beim Abladen: anderer AbladeBild - Animation
-				If Ablade_Animation = 1 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 2 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 3 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 4 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 5 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 6 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 7 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-				If Ablade_Animation = 8 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 1 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 2 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 3 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 4 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 5 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 6 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 7 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+				If Ablade_Animation = 8 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 			End If
 		End If
 		' The rail is drawn over the loco when Schienenebene is True, in the same order as the
@@ -395,18 +393,18 @@ Partial Public Class frmMain
 				For i=Ablade_Animation To 1 Step -1
 					
 					Call Zeitmessung_On()
-					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 					If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
 					
 					
-					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_R_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					If Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 					' liegt über dem Zug
 					Zug.BackgroundImage = TempBild_Lok
@@ -420,17 +418,17 @@ Partial Public Class frmMain
 				For i=Ablade_Animation To 1 Step -1
 					
 					Call Zeitmessung_On()
-					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+					TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 					If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
 					
-					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
-					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+					If i = 1 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 2 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 3 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 4 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 5 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 6 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 7 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
+					If i = 8 Then TempGrafik_Lok.DrawImage(Abladen_L_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					If Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 					Zug.BackgroundImage = TempBild_Lok
 					' liegt über dem Zug
@@ -455,30 +453,30 @@ Partial Public Class frmMain
 				
 				Call Zeitmessung_On()
 				
-				TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+				TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 				
 				'aktuellen PicHintergrund anstelle vom Löschbild einsetzen
-				Quelle_lok.X = Moving
+				Ziel_lok.X = Moving
 				If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
 				
 				Select Case (Takt - 1)
 					
 					Case 0
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 1
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 2
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 3
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 4
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 5
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 6
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 7
-						TempGrafik_Lok.DrawImage(Lokbild_R_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_R_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 				End Select 'select case
 				
 				If Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
@@ -498,31 +496,31 @@ Partial Public Class frmMain
 				' left edge before Zug is hidden.
 				Call Zeitmessung_On()
 				
-				TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Quelle_Gleisplan, Ziel_Gleisplan, GraphicsUnit.Pixel)
+				TempGrafik_Lok.DrawImage(TempBild_Gleisplan, Ziel_Gleisplan, Quelle_Gleisplan, GraphicsUnit.Pixel)
 				
 				'aktuellen PicHintergrund anstelle vom Löschbild einsetzen
-				Quelle_lok.X = Moving
+				Ziel_lok.X = Moving
 				If Not Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel) ' liegt unter dem Zug
 				
 				
 				Select Case (Takt - 1)
 					
 					Case 0
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt1.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 1
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt2.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt2.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 2
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt3.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt3.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 3
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt4.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt4.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 4
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt5.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt5.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 5
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt6.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt6.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 6
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt7.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt7.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 					Case 7
-						TempGrafik_Lok.DrawImage(Lokbild_L_Takt8.BackgroundImage, Quelle_lok, Ziel_lok, GraphicsUnit.Pixel)
+						TempGrafik_Lok.DrawImage(Lokbild_L_Takt8.BackgroundImage, Ziel_lok, Quelle_lok, GraphicsUnit.Pixel)
 				End Select 'select case
 				If Schienenebene Then TempGrafik_Lok.DrawImage(Schienenbild.BackgroundImage, Ziel_Schiene, Quelle_Schiene, GraphicsUnit.Pixel)
 				

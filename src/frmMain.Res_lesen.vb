@@ -216,7 +216,7 @@ Partial Public Class frmMain
         End Using
         Tempgrafik_Schiene = Graphics.FromImage(Tempbild_Schiene)
         Tempgrafik_Schiene.Clear(Color.White)
-        Dim Zielrechteck_Schiene As New Rectangle(0, 0, Schienenbild.BackgroundImage.Width, Schienenbild.BackgroundImage.Height)
+        Dim Quellrechteck_Schiene As New Rectangle(0, 0, Schienenbild.BackgroundImage.Width, Schienenbild.BackgroundImage.Height)
         ' Die Schiene 1:1 in das Bild kopieren (Solange, bis das Feld gefüllt ist.)
         For Schleife_A = 0 To ScreenBreite Step Schienenbild.BackgroundImage.Width
             ' The loop steps by the tile width from 0 up to and including ScreenBreite, so the
@@ -225,9 +225,9 @@ Partial Public Class frmMain
             ' loop never ends.
             Dim Abschnitt As New Rectangle(Schleife_A, 0, Schienenbild.BackgroundImage.Width, Schienenbild.BackgroundImage.Height)
             ' In this DrawImage overload the first rectangle is the destination and the second the
-            ' source, so Abschnitt places the tile and Zielrechteck_Schiene selects the whole rail
+            ' source, so Abschnitt places the tile and Quellrechteck_Schiene selects the whole rail
             ' image.
-            Tempgrafik_Schiene.DrawImage(Schienenbild.BackgroundImage, Abschnitt, Zielrechteck_Schiene, GraphicsUnit.Pixel)
+            Tempgrafik_Schiene.DrawImage(Schienenbild.BackgroundImage, Abschnitt, Quellrechteck_Schiene, GraphicsUnit.Pixel)
         Next 'Hier reicht die Schleife bis zur vollen Bildschirmgröße, nicht durch die Würfelanzahl gesteuert.
         ' Pixel 0,0 comes from the first tile, so the rail's own top-left colour becomes
         ' transparent across the whole strip; the white from Clear is keyed out only if it matches
