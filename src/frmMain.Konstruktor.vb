@@ -72,7 +72,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Created stopped and at zero; it only measures time after Start is called.
     ''' </summary>
-    Private _sw As New System.Diagnostics.Stopwatch
+    Private Stoppuhr As New System.Diagnostics.Stopwatch
 
 #End Region
 

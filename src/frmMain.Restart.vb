@@ -1,7 +1,7 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub Restart_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Restart.Tick
+    Private Sub Restart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Restart.Tick
 
         ' Stopped first, so this tick fires once until re-enabled.
         Restart.Enabled = False

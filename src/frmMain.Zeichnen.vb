@@ -54,15 +54,15 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub Pause_machen(ByVal Milli_Sekunden As Integer)
         If Milli_Sekunden < 1 Then Milli_Sekunden = 1
-        Dim a = Milli_Sekunden \ 10
-        Dim b = Milli_Sekunden Mod 10
+        Dim Zehnerschritte = Milli_Sekunden \ 10
+        Dim Rest = Milli_Sekunden Mod 10
 
-        For i As Integer = 0 To a - 1
+        For i As Integer = 0 To Zehnerschritte - 1
             Thread.Sleep(10)
             Application.DoEvents()
         Next
-        If (b > 0) Then
-            Thread.Sleep(b)
+        If (Rest > 0) Then
+            Thread.Sleep(Rest)
             Application.DoEvents()
         End If
     End Sub
@@ -392,14 +392,14 @@ Partial Public Class frmMain
     End Sub 'Abspann
 
     Private Sub Zeitmessung_On()
-        _sw.Restart()
+        Stoppuhr.Restart()
     End Sub
 
     Private Sub Zeitmessung_Off(ByVal ms As Integer)
-        _sw.Stop()
+        Stoppuhr.Stop()
         ' Pads each frame toward a target of 50 - Geschwindigkeit + ms, minus the time the frame
         ' already took. For example, Geschwindigkeit 20, ms 10 and 15 ms elapsed gives 25 ms.
-        Pause_Diff = 50 - Geschwindigkeit + ms - _sw.ElapsedMilliseconds
+        Pause_Diff = 50 - Geschwindigkeit + ms - Stoppuhr.ElapsedMilliseconds
         ' The pause is never shorter than ms.
         If Pause_Diff < ms Then Pause_Diff = ms
         Pause_machen(Pause_Diff)

@@ -22,7 +22,7 @@ Public Class frmOptions
     Private Select_Resource() As String
     Private Resourcen_Anzahl As Integer
     Private gefunden As Boolean = False
-    Private gefunden2 As Integer = 0
+    Private Fahrzeug_Index As Integer = 0
     Private Geschwindigkeit As Integer
     Private UserSCR_anzeigen As Boolean = False
     Private User_Bild_change As Boolean = False
@@ -217,10 +217,10 @@ Public Class frmOptions
                 ComboBox1.Items.Add(Anzeigename)
                 Select_Resource(DateiIndex) = SCR_Pfad & SCR_Name
 
-                Dim str As String = rm.GetObject("ResourcenID").ToString
+                Dim ResourcenID As String = rm.GetObject("ResourcenID").ToString
                 rm.ReleaseAllResources()
 
-                Select Case str
+                Select Case ResourcenID
 
                     Case "ALL"
                         ' Files with ID ALL stay in the list but are not counted in resanz. If
@@ -300,7 +300,7 @@ Public Class frmOptions
                 Fahrzeug_items(indx1) = (i).ToString
                 ' Fahrzeugbild holds the saved image index as text, so it is compared to
                 ' i.ToString. Without a match, entry 0 is preselected.
-                If Fahrzeugbild = i.ToString Then gefunden2 = indx1
+                If Fahrzeugbild = i.ToString Then Fahrzeug_Index = indx1
                 indx1 = indx1 + 1
             End If
         Next
@@ -310,7 +310,7 @@ Public Class frmOptions
         ComboBox3.ItemHeight = ImageList3.ImageSize.Height
         ComboBox3.Width = ImageList3.ImageSize.Width + 18
         ComboBox3.MaxDropDownItems = 4
-        If ComboBox3.Items.Count > 0 Then ComboBox3.SelectedIndex = gefunden2
+        If ComboBox3.Items.Count > 0 Then ComboBox3.SelectedIndex = Fahrzeug_Index
 
         If resanz = 0 Then
             MessageBox.Show("Es wurde kein WinRalrivia Bildschirmschoner gefunden!", "Achtung!", MessageBoxButtons.OK, MessageBoxIcon.Stop)

@@ -5,16 +5,17 @@ Module modFeiertage
 
     ' Ostersonntag berechnen
     Public Function Ostern() As Boolean
-        Dim a, b, c, d, e, f, g, h, i As Integer
+        Dim a, b, c, e, f, h, i As Integer
+        Dim Monat, Tag As Integer
         ' The four-digit year string is converted implicitly to Integer.
-        Dim j As Integer = Format(Now, "yyyy")
+        Dim Jahr As Integer = Format(Now, "yyyy")
 
         'Berechnung des Ostersonntages nach Gaus und Gaussreichem
-        f = j Mod 19 + 1
-        a = j \ 100 + 1
+        f = Jahr Mod 19 + 1
+        a = Jahr \ 100 + 1
         b = 3 * a \ 4 - 12
         c = (8 * a + 5) \ 25 - 5
-        i = 5 * j \ 4 - b - 10
+        i = 5 * Jahr \ 4 - b - 10
         e = (11 * f + 20 + c - b) Mod 30
         If e < 0 Then e = e + 30
         If (e = 25 AndAlso f > 11) OrElse e = 24 Then e = e + 1
@@ -24,23 +25,23 @@ Module modFeiertage
         If h < 21 Then h = h + 30
         h = h + (7 - (i + h) Mod 7)
         If h > 31 Then
-            g = 4
-            d = h - 31
+            Monat = 4
+            Tag = h - 31
         Else
-            g = 3
-            d = h
+            Monat = 3
+            Tag = h
         End If
 
         'Hat "Ostersonntag" den Rückgabewert True?
         ' DateSerial carries a day before the 1st or after the month's end into the next month, so
         ' Good Friday on 30 March still counts when Easter falls on 1 April.
-        If Today = DateSerial(j, g, d - 2) Then
+        If Today = DateSerial(Jahr, Monat, Tag - 2) Then
             Return True
-        ElseIf Today = DateSerial(j, g, d - 1) Then
+        ElseIf Today = DateSerial(Jahr, Monat, Tag - 1) Then
             Return True
-        ElseIf Today = DateSerial(j, g, d) Then
+        ElseIf Today = DateSerial(Jahr, Monat, Tag) Then
             Return True
-        ElseIf Today = DateSerial(j, g, d + 1) Then
+        ElseIf Today = DateSerial(Jahr, Monat, Tag + 1) Then
             Return True
         Else
             Return False
