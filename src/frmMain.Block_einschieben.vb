@@ -449,7 +449,7 @@ Partial Public Class frmMain
 		If richtung = 1 Then
 			' Ends once X passes ScreenBreite, with the sprite past the right edge. The drive-off
 			' loops draw no cargo.
-			For Moving=((X_Wert * Wuerfelbreite - Abladeposition_rechts)) To ScreenBreite Step Stepweite
+			For Moving=(X_Wert * Wuerfelbreite - Abladeposition_rechts) To ScreenBreite Step Stepweite
 				
 				Call Zeitmessung_On()
 				
@@ -490,7 +490,7 @@ Partial Public Class frmMain
 			' Lok fährt links aus der Form
 			
 			' fahrt beim letzten Schleifendurchgang aus der Form heraus
-			For Moving=(X_Wert * Wuerfelbreite - Abladeposition_links) To ((Lokbild_L_Takt1.BackgroundImage.Width * -1)) Step (Stepweite * -1)
+			For Moving=(X_Wert * Wuerfelbreite - Abladeposition_links) To (Lokbild_L_Takt1.BackgroundImage.Width * -1) Step (Stepweite * -1)
 				
 				' This loop runs down to minus the sprite width, so the loco has fully left the
 				' left edge before Zug is hidden.

@@ -141,7 +141,7 @@ Partial Public Class frmMain
         End If
 
         'wieviele Resourcen sind vorhanden?
-        Resanzahl = Int(Directory.GetFiles(My.Application.Info.DirectoryPath, "Win-RalriviaSCR???.resources").Length)
+        Resanzahl = Directory.GetFiles(My.Application.Info.DirectoryPath, "Win-RalriviaSCR???.resources").Length
         Dim i As Integer = 0
         ' Uses the same three-character pattern as the search below, so the count matches the
         ' number of stored names.
@@ -155,8 +155,8 @@ Partial Public Class frmMain
                 ' Strips the 10 characters of ".resources", because the resource manager expects
                 ' the base name without extension, e.g. "...\Win-RalriviaSCR012.resources" becomes
                 ' "...\Win-RalriviaSCR012".
-                ResNameAll(i) = (Mid$(foundFile, 1, (Len(foundFile) - 10)))
-                rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(ResNameAll((i)), ".", Nothing)
+                ResNameAll(i) = Mid$(foundFile, 1, Len(foundFile) - 10)
+                rm = System.Resources.ResourceManager.CreateFileBasedResourceManager(ResNameAll(i), ".", Nothing)
                 ResourcenID = rm.GetObject("ResourcenID").ToString()
                 rm.ReleaseAllResources()
 

@@ -46,19 +46,15 @@ Public Class frmOptions
 
     Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim iVersion As String
         Dim iMajor As String
         Dim iMinor As String
-        Dim iPrivate As String
 
         Pfad_XMLDatei()
 
         If Directory.Exists(Aplikationspfad) = False Then Directory.CreateDirectory(Aplikationspfad)
 
-        iVersion = Assembly.GetExecutingAssembly().GetName().Version.ToString
         iMajor = Assembly.GetExecutingAssembly().GetName().Version.Major.ToString
         iMinor = Assembly.GetExecutingAssembly().GetName().Version.Minor.ToString
-        iPrivate = Assembly.GetExecutingAssembly().GetName().Version.Build.ToString
 
         Label3.Text = iMajor & "." & iMinor
 
@@ -111,7 +107,7 @@ Public Class frmOptions
         Dim x As Integer
         Dim y As Integer
 
-        monindx = CInt(ComboBox2.SelectedIndex)
+        monindx = ComboBox2.SelectedIndex
 
         ' Uses the screen's Bounds origin but the WorkingArea size. Example: a 1920x1040 working
         ' area on a screen at Left 1920, with a 200 px wide form, gives x = 1920 + 860 = 2780.
@@ -297,7 +293,7 @@ Public Class frmOptions
         Dim indx1 As Integer = 0
         For i As Integer = 0 To 1000
             If EinzelSCR(i) Then
-                Fahrzeug_items(indx1) = (i).ToString
+                Fahrzeug_items(indx1) = i.ToString
                 ' Fahrzeugbild holds the saved image index as text, so it is compared to
                 ' i.ToString. Without a match, entry 0 is preselected.
                 If Fahrzeugbild = i.ToString Then Fahrzeug_Index = indx1
@@ -452,13 +448,11 @@ Public Class frmOptions
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        Dim F As String
         OpenFileDialog1.Title = "eigenes Bild für Win-Ralrivia Bildschirmschoner aussuchen"
         OpenFileDialog1.Filter = "Bilder (*.jpg/*.png/*.bmp/*.gif)|*.jpg;*.png;*.bmp;*.gif"
         OpenFileDialog1.FilterIndex = 1
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            F = OpenFileDialog1.FileName
-            PictureBox1.BackgroundImage = Image.FromFile(F)
+            PictureBox1.BackgroundImage = Image.FromFile(OpenFileDialog1.FileName)
 
             ' Stretches the file's picture to the chosen monitor's full resolution and releases the file.
             Dim Datei_Bild As Image = PictureBox1.BackgroundImage

@@ -48,7 +48,6 @@ Public Class frmRotateText
         Path.AddString(DrawingText, Me.Font.FontFamily, Me.Font.Style, Rotation_Texthoehe, New Point(0, 0), New StringFormat())
 
         Dim rect As RectangleF = Path.GetBounds
-        Dim PointFs() As PointF = Path.PathPoints
 
         Dim w As Double = rect.Width + rect.X
         Dim h As Double = rect.Height + rect.Y

@@ -91,15 +91,13 @@ Module modMain
         Dim hwnd As Integer
         Dim r As modclsWinAPI.RECT
         Dim winstyle As Integer
-        Dim cAPI As modclsWinAPI
 
         hwnd = Int32.Parse(arg)
-        cAPI = New modclsWinAPI
         r = New modclsWinAPI.RECT()
 
         ' GetClientRect always returns left and top as 0, so right and bottom are the width and
         ' height.
-        cAPI.GetClientRect(hwnd, r)
+        modclsWinAPI.GetClientRect(hwnd, r)
 
         With frm
             .WindowState = FormWindowState.Normal
@@ -110,13 +108,13 @@ Module modMain
 
         ' WS_CHILD is added before SetParent so the form acts as a child of the preview area
         ' rather than a top-level window.
-        winstyle = cAPI.GetWindowLong(frm.Handle.ToInt32, modclsWinAPI.GWL_STYLE)
+        winstyle = modclsWinAPI.GetWindowLong(frm.Handle.ToInt32, modclsWinAPI.GWL_STYLE)
         winstyle = winstyle Or modclsWinAPI.WS_CHILD
-        cAPI.SetWindowLong(frm.Handle.ToInt32, modclsWinAPI.GWL_STYLE, winstyle)
-        cAPI.SetParent(frm.Handle.ToInt32, hwnd)
-        cAPI.SetWindowLong(frm.Handle.ToInt32, modclsWinAPI.GWL_HWNDPARENT, hwnd)
+        modclsWinAPI.SetWindowLong(frm.Handle.ToInt32, modclsWinAPI.GWL_STYLE, winstyle)
+        modclsWinAPI.SetParent(frm.Handle.ToInt32, hwnd)
+        modclsWinAPI.SetWindowLong(frm.Handle.ToInt32, modclsWinAPI.GWL_HWNDPARENT, hwnd)
         ' With SWP_NOZORDER, HWND_TOP is ignored. The form is shown without taking focus.
-        cAPI.SetWindowPos(frm.Handle.ToInt32, modclsWinAPI.HWND_TOP, r.left, 0, r.right, r.bottom, modclsWinAPI.SWP_NOACTIVATE Or modclsWinAPI.SWP_SHOWWINDOW Or modclsWinAPI.SWP_NOZORDER)
+        modclsWinAPI.SetWindowPos(frm.Handle.ToInt32, modclsWinAPI.HWND_TOP, r.left, r.top, r.right, r.bottom, modclsWinAPI.SWP_NOACTIVATE Or modclsWinAPI.SWP_SHOWWINDOW Or modclsWinAPI.SWP_NOZORDER)
 
     End Sub
 
