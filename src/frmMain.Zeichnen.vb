@@ -133,31 +133,31 @@ Partial Public Class frmMain
         End If
 
         If Not IsNothing(Logo2.BackgroundImage) And Logo2_anzeigen Then
-            Dim source2 = New Rectangle(0, 0, Logo2.BackgroundImage.Width, Logo2.BackgroundImage.Height)
-            Dim dest2 = New Rectangle(xPos_Logo2 * FaktorX, yPos_Logo2 * FaktorY, Logo2.BackgroundImage.Width * FaktorX, Logo2.BackgroundImage.Height * FaktorX)
+            Dim source = New Rectangle(0, 0, Logo2.BackgroundImage.Width, Logo2.BackgroundImage.Height)
+            Dim dest = New Rectangle(xPos_Logo2 * FaktorX, yPos_Logo2 * FaktorY, Logo2.BackgroundImage.Width * FaktorX, Logo2.BackgroundImage.Height * FaktorX)
             oBitmap = Gleisbild.BackgroundImage
             oGraphic = Graphics.FromImage(oBitmap)
-            oGraphic.DrawImage(Logo2.BackgroundImage, dest2, source2, GraphicsUnit.Pixel)
+            oGraphic.DrawImage(Logo2.BackgroundImage, dest, source, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
             oGraphic.Dispose()
         End If
 
         If Not IsNothing(Logo3.BackgroundImage) And Logo3_anzeigen Then
-            Dim source3 = New Rectangle(0, 0, Logo3.BackgroundImage.Width, Logo3.BackgroundImage.Height)
-            Dim dest3 = New Rectangle(xPos_Logo3 * FaktorX, yPos_Logo3 * FaktorY, Logo3.BackgroundImage.Width * FaktorX, Logo3.BackgroundImage.Height * FaktorX)
+            Dim source = New Rectangle(0, 0, Logo3.BackgroundImage.Width, Logo3.BackgroundImage.Height)
+            Dim dest = New Rectangle(xPos_Logo3 * FaktorX, yPos_Logo3 * FaktorY, Logo3.BackgroundImage.Width * FaktorX, Logo3.BackgroundImage.Height * FaktorX)
             oBitmap = Gleisbild.BackgroundImage
             oGraphic = Graphics.FromImage(oBitmap)
-            oGraphic.DrawImage(Logo3.BackgroundImage, dest3, source3, GraphicsUnit.Pixel)
+            oGraphic.DrawImage(Logo3.BackgroundImage, dest, source, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
             oGraphic.Dispose()
         End If
 
         If Not IsNothing(Logo4.BackgroundImage) And Logo4_anzeigen Then
-            Dim source4 = New Rectangle(0, 0, Logo4.BackgroundImage.Width, Logo4.BackgroundImage.Height)
-            Dim dest4 = New Rectangle(xPos_Logo4 * FaktorX, yPos_Logo4 * FaktorY, Logo4.BackgroundImage.Width * FaktorX, Logo4.BackgroundImage.Height * FaktorX)
+            Dim source = New Rectangle(0, 0, Logo4.BackgroundImage.Width, Logo4.BackgroundImage.Height)
+            Dim dest = New Rectangle(xPos_Logo4 * FaktorX, yPos_Logo4 * FaktorY, Logo4.BackgroundImage.Width * FaktorX, Logo4.BackgroundImage.Height * FaktorX)
             oBitmap = Gleisbild.BackgroundImage
             oGraphic = Graphics.FromImage(oBitmap)
-            oGraphic.DrawImage(Logo4.BackgroundImage, dest4, source4, GraphicsUnit.Pixel)
+            oGraphic.DrawImage(Logo4.BackgroundImage, dest, source, GraphicsUnit.Pixel)
             Gleisbild.BackgroundImage = oBitmap
             oGraphic.Dispose()
         End If
@@ -170,10 +170,10 @@ Partial Public Class frmMain
             ' 800x400 on a 1920 wide screen becomes 960x480. The scaled image replaces the stored
             ' one.
             HintergrundLogo.BackgroundImage = Me.ZoomImage(HintergrundLogo.BackgroundImage, ScreenBreite * 0.5, ScreenBreite * 0.5 / (HintergrundLogo.BackgroundImage.Width / HintergrundLogo.BackgroundImage.Height))
-            Dim source5 = New Rectangle(0, 0, HintergrundLogo.BackgroundImage.Width, HintergrundLogo.BackgroundImage.Height)
+            Dim source = New Rectangle(0, 0, HintergrundLogo.BackgroundImage.Width, HintergrundLogo.BackgroundImage.Height)
             ' Centres the logo. For the example above, x = (1920 - 960) / 2 = 480.
-            Dim dest5 = New Rectangle((ScreenBreite - HintergrundLogo.BackgroundImage.Width) / 2, (ScreenHoehe - HintergrundLogo.BackgroundImage.Height) / 2, HintergrundLogo.BackgroundImage.Width, HintergrundLogo.BackgroundImage.Height)
-            TempGrafik_Gleisplan.DrawImage(HintergrundLogo.BackgroundImage, dest5, source5, GraphicsUnit.Pixel)
+            Dim dest = New Rectangle((ScreenBreite - HintergrundLogo.BackgroundImage.Width) / 2, (ScreenHoehe - HintergrundLogo.BackgroundImage.Height) / 2, HintergrundLogo.BackgroundImage.Width, HintergrundLogo.BackgroundImage.Height)
+            TempGrafik_Gleisplan.DrawImage(HintergrundLogo.BackgroundImage, dest, source, GraphicsUnit.Pixel)
         End If
     End Sub 'Hintergrund_zeichnen
 
@@ -286,15 +286,15 @@ Partial Public Class frmMain
             If Ladung_anzeigen And Not HalloweenOk And Not KarnevalOK And Not OsternOk And Not WeihnachtenOk And Not NeujahrOk Then
                 ' Copies the area of the chosen block and scales it to Ladungsbreite by
                 ' Ladungshoehe.
-                Dim source6 = New Rectangle(X_Wert * Wuerfelbreite, Y_Wert * Wuerfelhoehe, Wuerfelbreite, Wuerfelhoehe)
-                Dim dest6 = New Rectangle(0, 0, Ladungsbreite, Ladungshoehe)
+                Dim source = New Rectangle(X_Wert * Wuerfelbreite, Y_Wert * Wuerfelhoehe, Wuerfelbreite, Wuerfelhoehe)
+                Dim dest = New Rectangle(0, 0, Ladungsbreite, Ladungshoehe)
                 Dim LadungBild As Bitmap
                 Using Aufloesung As Graphics = Gleisbild.CreateGraphics
                     LadungBild = New Bitmap(Ladungsbreite, Ladungshoehe, Aufloesung)
                 End Using
                 TempGra = Graphics.FromImage(LadungBild)
                 TempGra.Clear(Color.White)
-                TempGra.DrawImage(Gleisbild.BackgroundImage, dest6, source6, GraphicsUnit.Pixel)
+                TempGra.DrawImage(Gleisbild.BackgroundImage, dest, source, GraphicsUnit.Pixel)
                 TempGra.Dispose()
                 If LadungBMP.BackgroundImage IsNot Nothing Then LadungBMP.BackgroundImage.Dispose() ' Releases the last block's picture.
                 LadungBMP.BackgroundImage = LadungBild
