@@ -84,7 +84,7 @@ Public Class frmOptions
 
         ' Ratios below 1.5 get the 4:3 monitor frame, e.g. 1280/1024 = 1.25. Wider ones get the
         ' 16:9 frame, e.g. 1920/1080 = 1.78.
-        If CDbl(ScreenBreite) / CDbl(ScreenHoehe) < 1.5 Then
+        If ScreenBreite / ScreenHoehe < 1.5 Then
             PictureBox1.Location = New Point(PictureBox3.Left + 46, PictureBox3.Top + 19)
             PictureBox1.Width = 150
             PictureBox1.Height = 108
