@@ -61,7 +61,7 @@ Partial Public Class frmMain
     Dim yPosAbladen(7) As Integer
     Dim WinkelAbladen(7) As Integer
 
-    Dim UserResource_anzeigen As Object = False
+    Dim UserResource_anzeigen As Boolean = False
     Dim allres As Boolean = False
     Dim UserRes As Boolean = False
     Dim StandardRes As Boolean = False
